@@ -1,7 +1,7 @@
-Imports CylazaFx40.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Domain
 Imports System.Web
 Imports System.Web.UI.WebControls
-Imports CylazaFx40.Sysatro.CAS.Core
+Imports Cylaza.Mediware.CAS.Core
 Namespace ASP
 Partial Class ns_procedurerequest_aspx
     Inherits NS_ProcedureRequest

@@ -717,7 +717,7 @@ Partial Public Class ns_procedurerequest_aspx
         
         ctrl.ID = "UpdatePanel1"
         
-        CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("style", "width: 100%;")
+        If TypeOf CObj(ctrl) Is System.Web.UI.IAttributeAccessor Then CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("style", "width: 100%;")
         
         Me.__BuildControl__control129(ctrl.Triggers)
         

@@ -5,6 +5,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Partial Public Class ns_procedurerequest_aspx
         Inherits Global.NS_ProcedureRequest
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across every instance of this page in the application domain, so the resource
