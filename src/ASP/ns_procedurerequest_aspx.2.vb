@@ -464,6 +464,10 @@ Namespace ASP
             parser.AddParsedSubObject(doctorItem)
             technicianItem = Me.__BuildControl__control72()
             parser.AddParsedSubObject(technicianItem)
+            ' Mono empties an HtmlSelect's items when it binds without a data source: bind it to its own items.
+            selectList.DataSource = New ListItem() {selectItem, nurseItem, doctorItem, technicianItem}
+            selectList.DataTextField = "Text"
+            selectList.DataValueField = "Value"
             Return selectList
         End Function
 
