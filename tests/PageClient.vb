@@ -140,6 +140,16 @@ Public Class PageClient
         Return Regex.Matches(Html, "name=""RptProcedReq\$ctl\d+\$hidProcedureCode""[^>]*value=""([^""]*)""").Cast(Of Match)().Select(Function(m) m.Groups(1).Value).ToList()
     End Function
 
+    ''' <summary>The name of a button on the grid row of the given procedure.</summary>
+    Public Function RowButton(code As String, button As String) As String
+        Return Regex.Match(Html, "name=""(RptProcedReq\$ctl\d+\$)hidProcedureCode""[^>]*value=""" & code & """").Groups(1).Value & button
+    End Function
+
+    ''' <summary>The name of the open button of an earlier request.</summary>
+    Public Function RequestButton(reqNo As String) As String
+        Return Regex.Match(Html, "name=""(RptItemDetails\$ctl\d+\$)hidReqNo""[^>]*value=""" & reqNo & """").Groups(1).Value & "imgView"
+    End Function
+
     ''' <summary>The text of the grid's total cell.</summary>
     Public Function Total() As String
         Return Regex.Match(Html, "id=""RptProcedReq_ctl\d+_tdtotal""[^>]*>\s*([^<]*?)\s*</td>").Groups(1).Value

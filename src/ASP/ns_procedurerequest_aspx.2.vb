@@ -48,7 +48,7 @@ Namespace ASP
             ctrl.ID = "imgMicroBioRequest"
             ' In this style the later "cursor: none" overrides "cursor: pointer", so the pointer
             ' is hidden over this button. The embedded line break matches the page markup.
-            CType(ctrl, IAttributeAccessor).SetAttribute("Style", "padding: 1px; cursor: pointer;" & vbCrLf & "                                            cursor: none; margin-top: 1px")
+            CType(ctrl, IAttributeAccessor).SetAttribute("Style", "padding: 1px;" & vbCrLf & "                                            cursor: none; margin-top: 1px")
             ctrl.CssClass = "NewButton"
             ctrl.ImageUrl = "../Img/MicroNotSend.png"
             ctrl.ToolTip = "MicroBiology Request Send"
