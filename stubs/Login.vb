@@ -26,7 +26,7 @@ Public Class Login
             Return
         End If
         For Each field As String In Fields
-            context.Session(field) = query(field)
+            context.Session(field) = If(String.IsNullOrEmpty(query(field)), Nothing, query(field))
         Next
         context.Response.Redirect(If(String.IsNullOrEmpty(query("ReturnUrl")), "~/NS/ProcedureRequest.aspx", query("ReturnUrl")), False)
     End Sub
