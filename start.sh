@@ -58,4 +58,5 @@ for _ in $(seq 60); do
   curl -sf -o /dev/null "http://127.0.0.1:$PORT/Login.aspx" && break
   sleep 1
 done
+curl -sf -o /dev/null "http://127.0.0.1:$PORT/Login.aspx" || { cat "$run/mono.log"; echo "The host did not start."; exit 1; }
 echo "Serving $ROOT on http://127.0.0.1:$PORT/ (stop: ./start.sh stop)"

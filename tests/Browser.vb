@@ -16,15 +16,16 @@ Public Class Browser
     Public Sub New()
         Chromium = Process.Start(New ProcessStartInfo("/usr/lib/chromium/chromium", "--headless --no-sandbox --disable-gpu --disable-background-networking " &
             "--disable-component-update --no-first-run --remote-debugging-port=0 --user-data-dir=" & Profile & " about:blank") With {
-            .UseShellExecute = False, .RedirectStandardError = True})
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         Dim line As String
         Do
             line = Chromium.StandardError.ReadLine()
         Loop Until line Is Nothing OrElse line.StartsWith("DevTools listening on ")
         Dim endpoint = New Uri(line.Substring("DevTools listening on ".Length))
-        Dim errors = Chromium.StandardError
-        Dim drain As New Thread(Sub() errors.ReadToEnd()) With {.IsBackground = True}
-        drain.Start()
+        For Each output In {Chromium.StandardOutput, Chromium.StandardError}
+            Dim drain As New Thread(Sub() output.ReadToEnd()) With {.IsBackground = True}
+            drain.Start()
+        Next
         Dim targets = Json.Deserialize(Of List(Of Dictionary(Of String, Object)))(New Net.WebClient().DownloadString("http://" & endpoint.Authority & "/json/list"))
         Socket.ConnectAsync(New Uri(CStr(targets.First(Function(t) CStr(t("type")) = "page")("webSocketDebuggerUrl"))), CancellationToken.None).Wait()
         Send("Page.enable", New Dictionary(Of String, Object))

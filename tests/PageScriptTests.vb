@@ -4,7 +4,12 @@ Public Class PageScriptTests
         Dim browser As New Browser()
         browser.Navigate(PageClient.BaseUrl & "/Login.aspx?UserCode=nurse1&UserName=Nurse&HoCode=HO1&OutletCode=NS01&ReturnUrl=" &
             Uri.EscapeDataString("/NS/ProcedureRequest.aspx?Pt_No=PT" & (1000 + n) & "&IpNo=IP" & (1000 + n) & "&DoCode=D001"))
-        Assert.Equal("", browser.Evaluate("__errors.join('|')"))
+        Try
+            Assert.Equal("", browser.Evaluate("__errors.join('|')"))
+        Catch
+            browser.Dispose()
+            Throw
+        End Try
         Return browser
     End Function
 

@@ -13,7 +13,10 @@ fi
 root=$(mktemp -d)
 export ROOT=$root PORT=8081
 trap '"$here/start.sh" stop; rm -rf "$root"' EXIT
-for f in "$here"/src/*; do [ "$(basename "$f")" = App_Data ] || ln -s "$f" "$root/"; done
+for f in "$here"/src/* "$here/src/bin" "$here/src/node_modules"; do   # bin/ and node_modules/ come with start.sh
+  name=$(basename "$f")
+  [ "$name" = App_Data ] || [ -L "$root/$name" ] || ln -s "$f" "$root/$name"
+done
 mkdir "$root/App_Data"
 cat "$here/src/App_Data/Schema.sql" "$here/src/App_Data/Example.sql" "$here/tests/Fixture.sql" | sqlite3 "$root/App_Data/App.db"
 "$here/start.sh"
