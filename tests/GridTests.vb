@@ -87,6 +87,16 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Public Sub DeletingAnUnsavedMicrobiologyRowDeletesThePatientsPendingRequestForIt()
+        Db.Execute("INSERT INTO SpecimenRequest (KIND, PT_NO, IP_NO, PD_CODE, DO_CODE) VALUES ('M', 'PT1005', 'IP1005', 'P002', 'D001')")
+        Dim page = NewPage(5).Add("P002")
+        Assert.Equal(1L, Db.Query("SELECT COUNT(*) FROM SpecimenRequest WHERE PT_NO = 'PT1005'").Rows(0)(0))
+        page.ClickImage(page.RowButton("P002", "imgDelete"))
+        Assert.Empty(page.GridCodes())
+        Assert.Equal(0L, Db.Query("SELECT COUNT(*) FROM SpecimenRequest WHERE PT_NO = 'PT1005'").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub ClearEmptiesTheEntryRow()
         Dim page = NewPage(2).Pick("P001").ClickImage("imgclear")
         For Each id In {"TxtProcedurelist", "TxtFootProcedurelist", "TxtPrcDate", "TxtProcTime", "TxtQty", "cmbContainer", "TxtPicupBy"}
