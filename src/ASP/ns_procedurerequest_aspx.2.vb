@@ -46,8 +46,7 @@ Namespace ASP
             ' below override the theme. Moving this call later would let the skin win.
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "imgMicroBioRequest"
-            ' In this style the later "cursor: none" overrides "cursor: pointer", so the pointer
-            ' is hidden over this button. The embedded line break matches the page markup.
+            ' The pointer is hidden over this button. The embedded line break matches the page markup.
             CType(ctrl, IAttributeAccessor).SetAttribute("Style", "padding: 1px;" & vbCrLf & "                                            cursor: none; margin-top: 1px")
             ctrl.CssClass = "NewButton"
             ctrl.ImageUrl = "../Img/MicroNotSend.png"
