@@ -1,6 +1,3 @@
-Imports System.Net.WebSockets
-Imports System.Threading
-
 ''' <summary>
 ''' Headless Chromium driven over its DevTools protocol, to run the page script in a real browser;
 ''' script errors of the page are collected in window.__errors.

@@ -1,6 +1,3 @@
-Imports System.Net.Http
-Imports System.Text.RegularExpressions
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
