@@ -81,6 +81,10 @@ Public Class Browser
     Public Sub Dispose() Implements IDisposable.Dispose
         Chromium.Kill()
         Chromium.WaitForExit(5000)
-        IO.Directory.Delete(Profile, True)
+        Try
+            IO.Directory.Delete(Profile, True)
+        Catch ex As IO.IOException
+            ' Its helper processes may still be closing files; the test command's temporary folder goes at its end.
+        End Try
     End Sub
 End Class

@@ -22,7 +22,7 @@ cat "$here/src/App_Data/Schema.sql" "$here/src/App_Data/Example.sql" "$here/test
 "$here/start.sh"
 dotnet build "$here/tests/App.Tests.vbproj" -nologo -v q -o "$here/tests/bin/out"
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-export APP_URL=http://127.0.0.1:$PORT APP_DB=$root/App_Data/App.db
+export APP_URL=http://127.0.0.1:$PORT APP_DB=$root/App_Data/App.db TMPDIR=$root
 mono "$runner" "$here/tests/bin/out/App.Tests.dll" -noshadow -nologo -xml "$root/results.xml" | grep -v '^\s*$' || true
 python3 - "$root/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
