@@ -18,7 +18,7 @@ Public Class AjaxRequest
             Return
         End If
         Dim dt = Cylaza.Mediware.CAS.Domain.DataAccess.Query("SELECT P.PD_CODE, P.PDC_DESC, P.PDC_ALIAS, P.PCC_TYPE, P.REPORT_TYPE, P.RATE, " &
-            "IFNULL(C.PPC_CODE || IFNULL(',' || C.PPC_COLOR, ''), '') AS PPC_CODE, P.PDC_PICKUPBY FROM Procedures P " &
+            Cylaza.Mediware.CAS.Domain.DataAccess.ContainerCode & " AS PPC_CODE, P.PDC_PICKUPBY FROM Procedures P " &
             "LEFT JOIN Container C ON C.PPC_CODE = P.PPC_CODE WHERE P.OU_CODE = @p0 AND (instr(upper(P.PD_CODE), upper(@p1)) " &
             "OR instr(upper(P.PDC_DESC), upper(@p1)) OR instr(upper(P.PDC_ALIAS), upper(@p1))) " &
             "AND (@p2 = 0 OR P.PD_CODE IN (SELECT PD_CODE FROM DoctorFavourite WHERE DO_CODE = @p3)) ORDER BY P.PDC_DESC",

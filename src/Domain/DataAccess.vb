@@ -4,6 +4,9 @@ Namespace Cylaza.Mediware.CAS.Domain
     ''' a Date binds as 'yyyy-MM-dd HH:mm:ss' text, Date.MinValue (unset) and Nothing as NULL.
     ''' </summary>
     Friend Module DataAccess
+        ''' <summary>A container's code in the page's form: 'code', or 'code,colour' when it has a colour (table alias C).</summary>
+        Friend Const ContainerCode As String = "IFNULL(C.PPC_CODE || IFNULL(',' || C.PPC_COLOR, ''), '')"
+
         ''' <summary>Opens a connection; Mono.Data.Sqlite itself expands |DataDirectory|.</summary>
         Friend Function Open() As Mono.Data.Sqlite.SqliteConnection
             Dim cn As New Mono.Data.Sqlite.SqliteConnection(System.Configuration.ConfigurationManager.ConnectionStrings("App").ConnectionString)

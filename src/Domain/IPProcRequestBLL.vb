@@ -8,7 +8,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Function GetAllDataByPatientNo(reqNo As String) As DataTable
             Return Query("SELECT ROW_NUMBER() OVER (ORDER BY L.ITEM_SLNO) AS Slno, P.PDC_DESC AS ProcedureName, L.PD_CODE AS ProcedureCode, " &
                          "L.PRIORITY AS Priority, IFNULL(C.PPC_CONTAINER, '') AS PickContainer, " &
-                         "IFNULL(C.PPC_CODE || IFNULL(',' || C.PPC_COLOR, ''), '') AS PickContainerCode, IFNULL(C.PPC_COLOR, '') AS PickContainerColor, " &
+                         ContainerCode & " AS PickContainerCode, IFNULL(C.PPC_COLOR, '') AS PickContainerColor, " &
                          "L.PICKUP_BY AS PickBy, IFNULL(strftime('%d/%m/%Y %H:%M', L.PICKUP_DATE), '') AS PickDate, " &
                          "IFNULL(strftime('%H:%M', L.PICKUP_DATE), '') AS PickTime, IFNULL(L.PICKUP_TIME_CODE, '') AS PickTimeCode, " &
                          "L.QTY AS Qty, L.AMOUNT AS Amount, SUM(L.AMOUNT) OVER (ORDER BY L.ITEM_SLNO) AS TotalAmount, L.UNIT_AMOUNT AS UnitAmount, " &

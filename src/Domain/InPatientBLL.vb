@@ -3,8 +3,6 @@ Namespace Cylaza.Mediware.CAS.Domain
     ''' Admissions, labs, containers, templates and the numbering and rate settings of procedure requests.
     ''' </summary>
     Public Class InPatientBLL
-        Private Const ContainerCode As String = "IFNULL(C.PPC_CODE || IFNULL(',' || C.PPC_COLOR, ''), '')"
-
         ''' <summary>The admission's date, nursing station, room and bed. The second argument is not used.</summary>
         Public Function GetPatientBedInfoById(ipNo As String, unused As String) As DataTable
             Return Query("SELECT A.Admission_Date, N.NS_DESC AS Nursing_Station, A.Bed_Number, A.BedCode, A.Room_Type, A.RMC_DESC, " &
