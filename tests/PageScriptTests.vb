@@ -38,14 +38,22 @@ Public Class PageScriptTests
             Dim pickup = "20/" & Date.Today.ToString("MM/yyyy") & " 10:30"
             Assert.Equal(pickup & "|" & pickup & "|500.00", browser.Evaluate("Foot('TxtPrcDate').val() + '|' + Foot('TxtFootPrcDate').val() + '|' + Foot('TxtAmount').val()"))
             browser.Run("Foot('imgAdd').click()")
-            browser.WaitFor("$('[id*=_hidProcedureCode]').length == 1")
+            browser.WaitFor("$('[id*=_hidProcedureCode]').length == 1 && Foot('TxtProcedurelist').autocomplete('instance')")
             Assert.Equal("500.00", browser.Evaluate("$.trim(Foot('tdtotal').text())"))
+            ' A second procedure through the partial postback that the first add left: its time is posted too.
+            browser.Run("Foot('TxtProcedurelist').val('creat').autocomplete('search', 'creat')")
+            browser.WaitFor("$('.ui-menu-item:visible').length == 1")
+            browser.Run("$('.ui-menu-item-wrapper:visible').click(); Foot('TxtProcTime').val('09:00').change(); Foot('TxtPrcDate').datepicker('show')")
+            browser.Run("$('.ui-datepicker-calendar a').filter(function () { return $(this).text() == '21'; }).click(); Foot('imgAdd').click()")
+            browser.WaitFor("$('[id*=_hidProcedureCode]').length == 2")
+            Assert.Equal("680.00", browser.Evaluate("$.trim(Foot('tdtotal').text())"))
             browser.Run("$('#btSave').click()")
             browser.WaitFor("$('#divSaveMessage').is(':visible')")
             Assert.Equal("", browser.Evaluate("__errors.join('|')"))
         End Using
-        Dim line = Db.Query("SELECT L.PD_CODE, L.QTY, L.AMOUNT, strftime('%d/%m/%Y %H:%M', L.PICKUP_DATE) FROM ProcRequestLine L WHERE L.REQ_NO = @p0", number).Rows(0)
-        Assert.Equal({"P001", "2", "500", "20/" & Date.Today.ToString("MM/yyyy") & " 10:30"}, line.ItemArray.Select(Function(v) CStr(v)))
+        Dim lines = Db.Query("SELECT L.PD_CODE, L.QTY, L.AMOUNT, strftime('%d/%m/%Y %H:%M', L.PICKUP_DATE) FROM ProcRequestLine L WHERE L.REQ_NO = @p0 ORDER BY L.PD_CODE", number).Rows
+        Assert.Equal({"P001", "2", "500", "20/" & Date.Today.ToString("MM/yyyy") & " 10:30"}, lines(0).ItemArray.Select(Function(v) CStr(v)))
+        Assert.Equal({"P005", "1", "180", "21/" & Date.Today.ToString("MM/yyyy") & " 09:00"}, lines(1).ItemArray.Select(Function(v) CStr(v)))
     End Sub
 
     <Fact>
