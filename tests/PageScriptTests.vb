@@ -43,7 +43,7 @@ Public Class PageScriptTests
             ' A second procedure through the partial postback that the first add left: its time is posted too.
             browser.Run("Foot('TxtProcedurelist').val('creat').autocomplete('search', 'creat')")
             browser.WaitFor("$('.ui-menu-item:visible').length == 1")
-            browser.Run("$('.ui-menu-item-wrapper:visible').click(); Foot('TxtProcTime').val('09:00').change(); Foot('TxtPrcDate').datepicker('show')")
+            browser.Run("$('.ui-menu-item-wrapper:visible').click(); Foot('TxtProcTime').val('900').change(); Foot('TxtPrcDate').datepicker('show')")
             browser.Run("$('.ui-datepicker-calendar a').filter(function () { return $(this).text() == '21'; }).click(); Foot('imgAdd').click()")
             browser.WaitFor("$('[id*=_hidProcedureCode]').length == 2")
             Assert.Equal("680.00", browser.Evaluate("$.trim(Foot('tdtotal').text())"))
