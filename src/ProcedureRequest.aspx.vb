@@ -622,7 +622,7 @@ Partial Public Class NS_ProcedureRequest
                         Throw New Exception("Outlet Code Missing!")
                     End If
                 ElseIf Request("RadRequest") = "Y" Then
-                    objProcedure.OuCode = Session("OutletCode").ToString()
+                    objProcReq.OuCode = Session("OutletCode").ToString()
                 Else
                     If dtOutlet.Rows.Count <> 0 Then
                         objProcReq.OuCode = dtOutlet.Rows(0)("CAC_REQOUCODE")
@@ -717,6 +717,7 @@ Partial Public Class NS_ProcedureRequest
             End If
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            ShowMessage("Procedure Request Not Saved", True)
             btSave.Enabled = True
         End Try
 
@@ -1456,7 +1457,7 @@ Partial Public Class NS_ProcedureRequest
                                 dr("ReportType") = DirectCast(.Items(i).FindControl("hidMicroBiology"), HtmlInputHidden).Value
                                 dr("SendRequest") = DirectCast(.Items(i).FindControl("hidMicrobioRequest"), HtmlInputHidden).Value
                                 dr("SendRequest") = DirectCast(.Items(i).FindControl("hidMicrobioRequest"), HtmlInputHidden).Value
-                                dr("BMC_SLNO") = DirectCast(.Items(i).FindControl("hidMicrobioRequest"), HtmlInputHidden).Value
+                                dr("BMC_SLNO") = DirectCast(.Items(i).FindControl("hidBMCSLNO"), HtmlInputHidden).Value
                                 dr("Remarks") = DirectCast(.Items(i).FindControl("hidRemarks"), HtmlInputHidden).Value
                                 dr("SelectDate") = DirectCast(.Items(i).FindControl("hidSelectDate"), HtmlInputHidden).Value
                                 dt_Procedure.Rows.Add(dr)
@@ -1627,7 +1628,7 @@ Partial Public Class NS_ProcedureRequest
                 End With
 
             Catch Exp As Exception
-
+                _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & Exp.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, Exp, "", "")
             End Try
         End If
         If (e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem) AndAlso _
@@ -2014,7 +2015,7 @@ Partial Public Class NS_ProcedureRequest
                     dr("Amount") = Drow.Item("Amount")
                     dr("TotalAmount") = Total
                     dr("UnitAmount") = Drow.Item("UnitAmount")
-                    dr("ItemSlno") = SlNo
+                    dr("ItemSlno") = SlNo1
 
                     dr("ReportType") = Drow.Item("REPORTTYPE")
                     dr("SendRequest") = "N"
@@ -2102,5 +2103,6 @@ Partial Public Class NS_ProcedureRequest
         Dim oEventArg As EventArgs = CType(Session("btnEventArg"), EventArgs)
         hdnDuplicateSaveBool.Value = "True"
         btSave_Click(oSender, oEventArg)
+        hdnDuplicateSaveBool.Value = ""
     End Sub
 End Class

@@ -116,6 +116,11 @@ Public Class GridTests
         page.Submit("hidInserttemplate")
         Assert.True(page.Runs("ShowError('Warning','Procedure Already added');"))
         Assert.Equal({"P001", "P005"}, page.GridCodes())
+        page = NewPage(2).Add("P002").Add("P003")
+        page.ClickImage(page.RowButton("P002", "imgDelete"))
+        page("hidTempCode") = "T01"
+        page.Submit("hidInserttemplate").ClickImage(page.RowButton("P001", "imgDelete"))
+        Assert.Equal({"P003", "P005"}, page.GridCodes())
     End Sub
 
     <Fact>
